@@ -1,0 +1,40 @@
+namespace Telerik.DockExamplesCSharp.Dock.Examples.DockingZoneFixedSize
+{
+    using System;
+    using System.Web.UI;
+    using System.Web.UI.WebControls;
+    using Telerik.WebControls;
+
+    /// <summary>
+    /// Code-behind for the fixed-size zone sample. Zone sizes are set in the markup, and this class
+    /// only declares the controls.
+    /// </summary>
+    public class DefaultCS : Telerik.QuickStart.XhtmlPage
+    {
+        #region DeclareControlsHack
+		/// <summary>
+		/// Field names must match the markup IDs exactly, including the lowercase Raddockingzone4.
+		/// </summary>
+		protected Telerik.WebControls.RadDockingManager RadDockingManager1;
+		protected Telerik.WebControls.RadDockingZone RadDockingZone3;
+		protected Telerik.WebControls.RadDockableObject RadDockableObject1;
+		protected Telerik.WebControls.RadDockableObject RadDockableObject2;
+		protected Telerik.WebControls.RadDockingZone RadDockingZone1;
+		protected Telerik.WebControls.RadDockingZone Raddockingzone4;
+		protected Telerik.WebControls.RadDockingZone RadDockingZone2;
+        #endregion
+
+        private void Page_Load(object sender, System.EventArgs e)
+        {
+        }
+
+        protected override void OnInit(EventArgs e) {
+			InitializeComponent();
+			base.OnInit(e);
+		}
+
+		private void InitializeComponent() {    
+			this.Load += new System.EventHandler(this.Page_Load);
+		}
+    }
+}

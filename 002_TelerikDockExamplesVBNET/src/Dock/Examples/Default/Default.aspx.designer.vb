@@ -1,0 +1,50 @@
+Namespace Dock.Examples.Default
+    
+    Partial Public Class [DefaultVB]
+    
+        '''<summary>
+        '''RadDockableObject1 control.
+        '''</summary>
+        '''<remarks>
+        '''Auto-generated field.
+        '''To modify move field declaration from designer file to code-behind file.
+        '''</remarks>
+        Protected RadDockableObject1 As Global.Telerik.WebControls.RadDockableObject
+        
+        '''<summary>
+        '''RadDockableObject2 control.
+        '''</summary>
+        '''<remarks>
+        '''Auto-generated field.
+        '''To modify move field declaration from designer file to code-behind file.
+        '''</remarks>
+        Protected RadDockableObject2 As Global.Telerik.WebControls.RadDockableObject
+        
+        '''<summary>
+        '''RadDockingZone1 control.
+        '''</summary>
+        '''<remarks>
+        '''Auto-generated field.
+        '''To modify move field declaration from designer file to code-behind file.
+        '''</remarks>
+        Protected RadDockingZone1 As Global.Telerik.WebControls.RadDockingZone
+        
+        '''<summary>
+        '''RadDockingZone2 control.
+        '''</summary>
+        '''<remarks>
+        '''Auto-generated field.
+        '''To modify move field declaration from designer file to code-behind file.
+        '''</remarks>
+        Protected RadDockingZone2 As Global.Telerik.WebControls.RadDockingZone
+        
+        '''<summary>
+        '''RadDockingManager1 control.
+        '''</summary>
+        '''<remarks>
+        '''Auto-generated field.
+        '''To modify move field declaration from designer file to code-behind file.
+        '''</remarks>
+        Protected RadDockingManager1 As Global.Telerik.WebControls.RadDockingManager
+    End Class
+End Namespace

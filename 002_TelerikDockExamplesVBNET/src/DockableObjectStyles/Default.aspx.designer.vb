@@ -1,0 +1,5 @@
+Namespace DockableObjectStyles
+    
+    Partial Public Class DefaultVB
+    End Class
+End Namespace
