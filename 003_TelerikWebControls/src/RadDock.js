@@ -1,0 +1,1 @@
+// The client script: drag and drop.
