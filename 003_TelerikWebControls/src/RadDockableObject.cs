@@ -277,14 +277,14 @@ namespace Telerik.WebControls
 
 			if ((grips & RadDockableObjectGrips.Top) != 0)
 			{
-				RenderGripRow(writer, columns);
+				RenderGripRow(writer, RadDockableObjectGrips.Top, columns);
 			}
 
 			writer.RenderBeginTag(HtmlTextWriterTag.Tr);
 
 			if ((grips & RadDockableObjectGrips.Left) != 0)
 			{
-				RenderGrip(writer, 1);
+				RenderGrip(writer, RadDockableObjectGrips.Left, 1);
 			}
 
 			writer.AddAttribute(HtmlTextWriterAttribute.Class, "RadDockBody");
@@ -304,29 +304,29 @@ namespace Telerik.WebControls
 
 			if ((grips & RadDockableObjectGrips.Right) != 0)
 			{
-				RenderGrip(writer, 1);
+				RenderGrip(writer, RadDockableObjectGrips.Right, 1);
 			}
 
 			writer.RenderEndTag();
 
 			if ((grips & RadDockableObjectGrips.Bottom) != 0)
 			{
-				RenderGripRow(writer, columns);
+				RenderGripRow(writer, RadDockableObjectGrips.Bottom, columns);
 			}
 		}
 
-		private void RenderGripRow(HtmlTextWriter writer, int columns)
+		private void RenderGripRow(HtmlTextWriter writer, RadDockableObjectGrips side, int columns)
 		{
 			writer.RenderBeginTag(HtmlTextWriterTag.Tr);
-			RenderGrip(writer, columns);
+			RenderGrip(writer, side, columns);
 			writer.RenderEndTag();
 		}
 
-		private void RenderGrip(HtmlTextWriter writer, int columns)
+		private void RenderGrip(HtmlTextWriter writer, RadDockableObjectGrips side, int columns)
 		{
 			RadDockableObjectGrip grip = new RadDockableObjectGrip();
 
-			grip.CssClass = "RadDockGrip";
+			grip.CssClass = "RadDockGrip RadDockGrip" + side;
 			grip.ApplyStyle(_gripStyle);
 
 			if (columns > 1)

@@ -32,11 +32,15 @@ namespace Telerik.WebControls
 
 			set
 			{
-				// Storing the default as -1 keeps it out of view state and keeps IsModified false
-				// for it.
+				// The default is stored as unset (-1); while it is unset already, the base is left
+				// alone, so the default stays out of view state and keeps IsModified false.
 				if (value == DefaultCellSpacing)
 				{
-					base.CellSpacing = -1;
+					if (base.CellSpacing != -1)
+					{
+						base.CellSpacing = -1;
+					}
+
 					return;
 				}
 
@@ -68,7 +72,11 @@ namespace Telerik.WebControls
 				// default, also 0.
 				if (value == DefaultCellPadding)
 				{
-					base.CellPadding = -1;
+					if (base.CellPadding != -1)
+					{
+						base.CellPadding = -1;
+					}
+
 					return;
 				}
 

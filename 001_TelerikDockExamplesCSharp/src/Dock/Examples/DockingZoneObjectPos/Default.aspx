@@ -1,7 +1,7 @@
 <%@ Page Language="C#" Inherits="Telerik.DockExamplesCSharp.Dock.Examples.DockingZoneObjectPos.DefaultCS" %>
 <!DOCTYPE html>
 <html>
-<head runat="server"><title>Zones and object positions</title></head>
+<head><title>Zones and object positions</title></head>
 <body>
 <form id="form1" runat="server">
 	<rad:RadDockingManager ID="RadDockingManager1" runat="server" />

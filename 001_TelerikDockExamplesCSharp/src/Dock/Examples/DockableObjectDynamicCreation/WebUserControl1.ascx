@@ -1,0 +1,2 @@
+<%@ Control %>
+<p>This content comes from <b>WebUserControl1.ascx</b>, a user control.</p>
