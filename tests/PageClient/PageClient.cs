@@ -79,6 +79,50 @@ namespace Telerik.DockExamples.Tests
 			return Send(new Uri(_url, action), body.ToString());
 		}
 
+		/// <summary>
+		/// The layout that the manager rendered into its hidden field.
+		/// </summary>
+		public string Layout
+		{
+			get { return Value("RadDockingManager1"); }
+		}
+
+		/// <summary>
+		/// The value of the input with this id, or null where there is none.
+		/// </summary>
+		public string Value(string id)
+		{
+			Match input = Regex.Match(_html, "<input[^>]*\\sid=\"" + id + "\"[^>]*>");
+
+			return input.Success ? (Attribute(input.Value, "value") ?? "") : null;
+		}
+
+		public bool IsChecked(string id)
+		{
+			return Regex.IsMatch(_html, "<input[^>]*\\sid=\"" + id + "\"[^>]*\\schecked");
+		}
+
+		/// <summary>
+		/// Whether the element with the given id renders inside the zone's div.
+		/// </summary>
+		public bool InZone(string id, string zoneId)
+		{
+			int start = _html.IndexOf("id=\"" + zoneId + "\"");
+			int end = start;
+
+			for (int depth = 1; (start >= 0) && (depth > 0); )
+			{
+				Match tag = new Regex("</?div\\b").Match(_html, end + 1);
+
+				end = tag.Index;
+				depth += (tag.Value == "<div") ? 1 : -1;
+			}
+
+			int at = _html.IndexOf("id=\"" + id + "\"");
+
+			return (start >= 0) && (start < at) && (at < end);
+		}
+
 		private static string Attribute(string tag, string name)
 		{
 			Match match = Regex.Match(tag, "\\s" + name + "=\"([^\"]*)\"");
