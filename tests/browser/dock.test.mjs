@@ -125,3 +125,15 @@ test('a dropped object glides to its place only while effects are on', async () 
 	assert.equal(await zoneOf(page, 'RadDockableObject1'), 'RadDockingZone1');
 	await page.close();
 });
+
+test('grips drag an object, and a horizontal zone lines it up where it is dropped', async () => {
+	const page = await open('Grips/Default.aspx');
+	await drag(page, '#RadDockableObject3 td.RadDockGripLeft', '#RadDockableObject1', 2, 20);
+	await drop(page);
+	assert.match(await page.inputValue('#RadDockingManager1'), /^RadDockableObject3=RadDockingZone1;RadDockableObject1=RadDockingZone1;/);
+
+	await drag(page, '#RadDockableObject1 td.RadDockGripLeft', '#Raddockingzone5');
+	await drop(page);
+	assert.equal(await zoneOf(page, 'RadDockableObject1'), 'Raddockingzone5');
+	await page.close();
+});
