@@ -182,17 +182,6 @@ namespace Telerik.WebControls
 			}
 		}
 
-		protected override void OnPreRender(EventArgs e)
-		{
-			base.OnPreRender(e);
-
-			if (_commands.Count > 0)
-			{
-				// Makes the page render __doPostBack for the command buttons.
-				Page.ClientScript.GetPostBackEventReference(this, string.Empty);
-			}
-		}
-
 		#region View state
 
 		protected override void TrackViewState()
