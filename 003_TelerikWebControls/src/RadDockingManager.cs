@@ -28,8 +28,8 @@ namespace Telerik.WebControls
 			".RadDockZone{min-height:40px;min-width:40px}" +
 			".RadDockZoneHorizontal{white-space:nowrap}" +
 			".RadDockZoneHorizontal>.RadDockableObject{display:inline-table;vertical-align:top;white-space:normal}" +
-			".RadDockZoneExpand.RadDockZoneVertical>.RadDockableObject{width:100%}" +
-			".RadDockZoneExpand.RadDockZoneHorizontal>.RadDockableObject{height:100%}" +
+			".RadDockZoneExpand.RadDockZoneVertical>.RadDockableObject{width:100%;margin-left:0;margin-right:0}" +
+			".RadDockZoneExpand.RadDockZoneHorizontal>.RadDockableObject{height:100%;margin-top:0;margin-bottom:0}" +
 			".RadDockBody>table:first-child{width:100%}" +
 			".RadDockGrip,.RadDockTitle{cursor:move}";
 
