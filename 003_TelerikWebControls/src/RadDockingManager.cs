@@ -115,6 +115,14 @@ namespace Telerik.WebControls
 		{
 			ApplyLayout();
 
+			return WriteLayout();
+		}
+
+		/// <summary>
+		/// The layout as the last <see cref="ApplyLayout"/> placed the objects.
+		/// </summary>
+		private string WriteLayout()
+		{
 			StringBuilder state = new StringBuilder();
 
 			foreach (RadDockableObject dockableObject in _objects)
@@ -209,7 +217,7 @@ namespace Telerik.WebControls
 			writer.AddAttribute(HtmlTextWriterAttribute.Type, "hidden");
 			writer.AddAttribute(HtmlTextWriterAttribute.Id, ClientID);
 			writer.AddAttribute(HtmlTextWriterAttribute.Name, UniqueID);
-			writer.AddAttribute(HtmlTextWriterAttribute.Value, SaveState());
+			writer.AddAttribute(HtmlTextWriterAttribute.Value, WriteLayout());
 			writer.RenderBeginTag(HtmlTextWriterTag.Input);
 			writer.RenderEndTag();
 
