@@ -196,7 +196,7 @@ var RadDock = {
 		var to = element.getBoundingClientRect();
 		var dx = from.left - to.left;
 		var dy = from.top - to.top;
-		var steps = Math.max(1, Math.round(this.settings.duration * 1000 / this.settings.rate));
+		var steps = Math.max(1, Math.round(this.settings.duration * 1000 / Math.max(1, this.settings.rate)));
 		if (!this.settings.effects || (!dx && !dy)) {
 			return;
 		}
