@@ -118,6 +118,12 @@ test('a dropped object glides to its place only while effects are on', async () 
 	await page.waitForTimeout(600);
 	assert.equal(await transform(), '');
 
+	await page.fill('#txtUpdateRate', '0');
+	await Promise.all([page.waitForNavigation(), page.click('#btnApply')]);
+	await drag(page, '#RadDockableObject1_TitleBar', '#RadDockingZone2', 40, 10);
+	await page.mouse.up();
+	await page.waitForFunction(() => !document.getElementById('RadDockableObject1').style.transform, null, { timeout: 5000 });
+
 	await Promise.all([page.waitForNavigation(), page.click('#chkEffects')]);
 	await drag(page, '#RadDockableObject1_TitleBar', '#RadDockingZone1', 40, 10);
 	await page.mouse.up();
@@ -128,6 +134,7 @@ test('a dropped object glides to its place only while effects are on', async () 
 
 test('grips drag an object, and a horizontal zone lines it up where it is dropped', async () => {
 	const page = await open('Grips/Default.aspx');
+	assert.ok((await page.locator('#RadDockableObject2').boundingBox()).width > 100);
 	await drag(page, '#RadDockableObject3 td.RadDockGripLeft', '#RadDockableObject1', 2, 20);
 	await drop(page);
 	assert.match(await page.inputValue('#RadDockingManager1'), /^RadDockableObject3=RadDockingZone1;RadDockableObject1=RadDockingZone1;/);
