@@ -15,6 +15,7 @@ namespace Telerik.DockExamples.Tests
 	public class PageClient
 	{
 		private CookieContainer _cookies = new CookieContainer();
+		private string _contentType;
 		private string _html;
 		private Uri _url;
 
@@ -26,6 +27,11 @@ namespace Telerik.DockExamples.Tests
 			string port = Environment.GetEnvironmentVariable(name.ToUpperInvariant() + "_PORT");
 
 			return "http://127.0.0.1:" + (string.IsNullOrEmpty(port) ? ((name == "cs") ? "8081" : "8082") : port) + "/";
+		}
+
+		public string ContentType
+		{
+			get { return _contentType; }
 		}
 
 		public string Html
@@ -153,6 +159,7 @@ namespace Telerik.DockExamples.Tests
 			using (StreamReader reader = new StreamReader(response.GetResponseStream()))
 			{
 				_url = response.ResponseUri;
+				_contentType = response.ContentType;
 				_html = reader.ReadToEnd();
 			}
 

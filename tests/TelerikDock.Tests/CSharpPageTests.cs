@@ -157,6 +157,7 @@ namespace Telerik.DockExamples.Tests
 		{
 			PageClient page = Open("Dock/Examples/HandlingControls/Default.aspx");
 			Assert.Equal("some text", page.Value("RadDockableObject1_TextBox1"));
+			Assert.Equal("text/html; charset=utf-8", page.ContentType);
 
 			page.PostBack("RadDockableObject1$TextBox1", "<b>hi</b>", "RadDockableObject1$ButtonUpdate", "Update");
 			Assert.Matches("id=\"RadDockableObject1_Label1\">\\s*<span>&lt;b&gt;hi&lt;/b&gt;</span>", page.Html);
