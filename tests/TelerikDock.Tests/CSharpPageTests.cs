@@ -143,6 +143,10 @@ namespace Telerik.DockExamples.Tests
 			page.PostBack();
 			Assert.Contains("effects:true,rate:75,duration:0.5", Settings(page));
 
+			page.PostBack("txtUpdateRate", "90", "txtDuration", "", "btnApply", "Apply");
+			Assert.Contains("effects:true,rate:75,duration:0.5", Settings(page));
+			Assert.Equal("75", page.Value("txtUpdateRate"));
+
 			page.PostBack("btnReset", "Reset");
 			Assert.Contains("rate:50,duration:0.3", Settings(page));
 			Assert.Equal("50", page.Value("txtUpdateRate"));

@@ -46,6 +46,7 @@ namespace Telerik.DockExamplesCSharp.DockEnabled
 		/// </summary>
 		protected override void OnPreRender(EventArgs e) {
             UpdateCheckBoxState();
+            base.OnPreRender(e);
 		}
         private void InitializeComponent()
         {

@@ -26,6 +26,7 @@ Namespace DockEnabled
         ''' </summary>
         Protected Overrides Sub OnPreRender(ByVal e As EventArgs)
             UpdateCheckBoxState()
+            MyBase.OnPreRender(e)
         End Sub
 
         '''<summary>

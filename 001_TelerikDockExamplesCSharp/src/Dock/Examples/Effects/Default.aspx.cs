@@ -88,18 +88,27 @@ namespace Telerik.DockExamplesCSharp.Dock.Examples.Effects
 			this.RadDockingManager1.EffectsUpdateRate = 50;
 			this.RadDockingManager1.EffectsDuration = 0.3f;
 			this.txtUpdateRate.Text = this.RadDockingManager1.EffectsUpdateRate.ToString();
-			// ToString uses the current culture, so 0.3 may show as "0,3". float.Parse reads it
+			// ToString uses the current culture, so 0.3 may show as "0,3". float.TryParse reads it
 			// back with the same culture.
 			this.txtDuration.Text = this.RadDockingManager1.EffectsDuration.ToString();
 		}
 
 		private void ApplyEffectsSettings()
 		{
-			// int.Parse and float.Parse throw FormatException on empty or non-numeric text, and
-			// OverflowException on out-of-range numbers. If the duration fails to parse, the new
-			// rate has already been applied.
-			this.RadDockingManager1.EffectsUpdateRate = int.Parse(this.txtUpdateRate.Text);
-			this.RadDockingManager1.EffectsDuration = float.Parse(this.txtDuration.Text);
+			// Both values are read before either is applied. Empty, non-numeric or out-of-range
+			// text in either box changes neither setting, and the boxes show the ones in force.
+			int updateRate;
+			float duration;
+			if(int.TryParse(this.txtUpdateRate.Text, out updateRate) && float.TryParse(this.txtDuration.Text, out duration))
+			{
+				this.RadDockingManager1.EffectsUpdateRate = updateRate;
+				this.RadDockingManager1.EffectsDuration = duration;
+			}
+			else
+			{
+				this.txtUpdateRate.Text = this.RadDockingManager1.EffectsUpdateRate.ToString();
+				this.txtDuration.Text = this.RadDockingManager1.EffectsDuration.ToString();
+			}
 		}
 	}
 }

@@ -65,11 +65,19 @@ Public Class DefaultVB
 
     Public Sub ApplyEffectsSettings()
 
-        ' Integer.Parse and Single.Parse throw on empty, non-numeric or out-of-range text. Both
-        ' use the server's current culture, as ToString did when filling the boxes, so the decimal
-        ' separator in the duration follows that culture.
-        RadDockingManager1.EffectsUpdateRate = Integer.Parse(txtUpdateRate.Text)
-        RadDockingManager1.EffectsDuration = Single.Parse(txtDuration.Text)
+        ' Integer.TryParse and Single.TryParse use the server's current culture, as ToString did
+        ' when filling the boxes, so the decimal separator in the duration follows that culture.
+        ' Empty, non-numeric or out-of-range text in either box changes neither setting, and the
+        ' boxes show the ones in force.
+        Dim updateRate As Integer
+        Dim duration As Single
+        If Integer.TryParse(txtUpdateRate.Text, updateRate) AndAlso Single.TryParse(txtDuration.Text, duration) Then
+            RadDockingManager1.EffectsUpdateRate = updateRate
+            RadDockingManager1.EffectsDuration = duration
+        Else
+            txtUpdateRate.Text = RadDockingManager1.EffectsUpdateRate.ToString()
+            txtDuration.Text = RadDockingManager1.EffectsDuration.ToString()
+        End If
     End Sub
 
     Protected RadDockingManager1 As RadDockingManager
