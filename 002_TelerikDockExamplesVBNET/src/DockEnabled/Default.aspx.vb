@@ -57,12 +57,12 @@ Namespace DockEnabled
             Me.chkBoxEnableManager.Checked = Me.RadDockingManager1.DockEnabled
             Me.chkBoxEnableZone1.Checked = Me.RadDockingZone1.DockEnabled
             Me.chkBoxEnableZone2.Checked = Me.RadDockingZone2.DockEnabled
-            ' A DockingMode of 0 means no flags are set, which this page treats as docking
-            ' disabled. Any non-zero combination of flags counts as enabled.
-            Me.chkBoxEnableObject1.Checked = Me.RadDockableObject1.DockingMode <> 0
-            Me.chkBoxEnableObject2.Checked = Me.RadDockableObject2.DockingMode <> 0
-            Me.chkBoxEnableObject3.Checked = Me.RadDockableObject3.DockingMode <> 0
-            Me.chkBoxEnableObject4.Checked = Me.RadDockableObject4.DockingMode <> 0
+            ' Disabled means no flags are set, which this page treats as docking disabled. Any
+            ' other combination of flags counts as enabled.
+            Me.chkBoxEnableObject1.Checked = Me.RadDockableObject1.DockingMode <> Telerik.WebControls.RadDockingModeFlags.Disabled
+            Me.chkBoxEnableObject2.Checked = Me.RadDockableObject2.DockingMode <> Telerik.WebControls.RadDockingModeFlags.Disabled
+            Me.chkBoxEnableObject3.Checked = Me.RadDockableObject3.DockingMode <> Telerik.WebControls.RadDockingModeFlags.Disabled
+            Me.chkBoxEnableObject4.Checked = Me.RadDockableObject4.DockingMode <> Telerik.WebControls.RadDockingModeFlags.Disabled
 
             Me.chkBoxShowTitleObject1.Checked = Me.RadDockableObject1.ShowTitleBarWhenDisabled
             Me.chkBoxShowTitleObject2.Checked = Me.RadDockableObject2.ShowTitleBarWhenDisabled
@@ -88,7 +88,7 @@ Namespace DockEnabled
                 ' flag, so a mode with only one of the two is never produced here.
                 Me.RadDockableObject1.DockingMode = Telerik.WebControls.RadDockingModeFlags.Floating Or Telerik.WebControls.RadDockingModeFlags.Docked
             Else
-                Me.RadDockableObject1.DockingMode = 0
+                Me.RadDockableObject1.DockingMode = Telerik.WebControls.RadDockingModeFlags.Disabled
             End If
         End Sub
 
@@ -96,7 +96,7 @@ Namespace DockEnabled
             If Me.chkBoxEnableObject2.Checked = True Then
                 Me.RadDockableObject2.DockingMode = Telerik.WebControls.RadDockingModeFlags.Floating Or Telerik.WebControls.RadDockingModeFlags.Docked
             Else
-                Me.RadDockableObject2.DockingMode = 0
+                Me.RadDockableObject2.DockingMode = Telerik.WebControls.RadDockingModeFlags.Disabled
             End If
         End Sub
 
@@ -104,7 +104,7 @@ Namespace DockEnabled
             If Me.chkBoxEnableObject3.Checked = True Then
                 Me.RadDockableObject3.DockingMode = Telerik.WebControls.RadDockingModeFlags.Floating Or Telerik.WebControls.RadDockingModeFlags.Docked
             Else
-                Me.RadDockableObject3.DockingMode = 0
+                Me.RadDockableObject3.DockingMode = Telerik.WebControls.RadDockingModeFlags.Disabled
             End If
         End Sub
 
@@ -112,7 +112,7 @@ Namespace DockEnabled
             If Me.chkBoxEnableObject4.Checked = True Then
                 Me.RadDockableObject4.DockingMode = Telerik.WebControls.RadDockingModeFlags.Floating Or Telerik.WebControls.RadDockingModeFlags.Docked
             Else
-                Me.RadDockableObject4.DockingMode = 0
+                Me.RadDockableObject4.DockingMode = Telerik.WebControls.RadDockingModeFlags.Disabled
             End If
         End Sub
 
